@@ -1,0 +1,14 @@
+using System;
+using System.Diagnostics;
+
+namespace SupportForum
+{
+internal sealed class Program
+{
+	[STAThreadAttribute()]
+	private static void Main()
+	{
+		Process.Start("http://www.support-forum.example/Default.aspx?TabId=107&forumid=2&scope=threads");
+	}
+}
+}

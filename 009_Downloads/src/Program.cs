@@ -1,0 +1,14 @@
+using System;
+using System.Diagnostics;
+
+namespace Downloads
+{
+	sealed class Program
+	{
+		[STAThread]
+		static void Main()
+		{
+            System.Diagnostics.Process.Start( "http://www.vendorsite.example/Default.aspx?tabid=93" );
+		}
+	}
+}
