@@ -137,6 +137,7 @@ Namespace Global.FengariSystem.Windows.Forms
                 Dim entry As Entry = Nothing
                 If Not _entries.TryGetValue(control, entry) Then Continue For
 
+                Dim sizeBefore As Size = control.Size
                 If Not TypeOf control Is TabPage Then
                     Dim location As Point = entry.Layout.InitialLocation
                     Dim size As Size = entry.Layout.InitialSize
@@ -153,7 +154,8 @@ Namespace Global.FengariSystem.Windows.Forms
 
                 If entry.Behavior.AutoBuffered Then DoubleBufferedProperty.SetValue(control, True, Nothing)
 
-                DrawBackground(control, entry)
+                ' A control whose size changed has had its background drawn by Control_SizeChanged.
+                If control.Size = sizeBefore Then DrawBackground(control, entry)
             Next
         End Sub
 
