@@ -5,7 +5,7 @@ namespace SupportForum
 {
 internal sealed class Program
 {
-	[STAThreadAttribute()]
+	[STAThread]
 	private static void Main()
 	{
 		Process.Start("http://www.support-forum.example/Default.aspx?TabId=107&forumid=2&scope=threads");

@@ -8,7 +8,7 @@ namespace Downloads
 		[STAThread]
 		static void Main()
 		{
-            System.Diagnostics.Process.Start( "http://www.vendorsite.example/Default.aspx?tabid=93" );
+            Process.Start( "http://www.vendorsite.example/Default.aspx?tabid=93" );
 		}
 	}
 }
