@@ -13,7 +13,7 @@ Partial Class WinFormResizerExampleForm
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents pnlTitle As System.Windows.Forms.Panel
-    Friend WithEvents label1 As System.Windows.Forms.Label
+    Friend WithEvents lblInstructions As System.Windows.Forms.Label
     Friend WithEvents lblTitle1 As System.Windows.Forms.Label
     Friend WithEvents pbxTitle As System.Windows.Forms.PictureBox
     Friend WithEvents iml As System.Windows.Forms.ImageList
@@ -47,7 +47,7 @@ Partial Class WinFormResizerExampleForm
         Me.components = New System.ComponentModel.Container
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(WinFormResizerExampleForm))
         Me.pnlTitle = New System.Windows.Forms.Panel
-        Me.label1 = New System.Windows.Forms.Label
+        Me.lblInstructions = New System.Windows.Forms.Label
         Me.lblTitle1 = New System.Windows.Forms.Label
         Me.pbxTitle = New System.Windows.Forms.PictureBox
         Me.iml = New System.Windows.Forms.ImageList(Me.components)
@@ -82,7 +82,7 @@ Partial Class WinFormResizerExampleForm
         'pnlTitle
         '
         Me.pnlTitle.BackgroundImage = CType(resources.GetObject("pnlTitle.BackgroundImage"), System.Drawing.Image)
-        Me.pnlTitle.Controls.Add(Me.label1)
+        Me.pnlTitle.Controls.Add(Me.lblInstructions)
         Me.pnlTitle.Controls.Add(Me.lblTitle1)
         Me.pnlTitle.Controls.Add(Me.pbxTitle)
         Me.pnlTitle.Dock = System.Windows.Forms.DockStyle.Top
@@ -92,16 +92,16 @@ Partial Class WinFormResizerExampleForm
         Me.pnlTitle.Size = New System.Drawing.Size(538, 158)
         Me.pnlTitle.TabIndex = 5
         '
-        'label1
+        'lblInstructions
         '
-        Me.label1.BackColor = System.Drawing.Color.Transparent
-        Me.label1.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.label1.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.label1.Location = New System.Drawing.Point(190, 116)
-        Me.label1.Name = "label1"
-        Me.label1.Size = New System.Drawing.Size(334, 33)
-        Me.label1.TabIndex = 2
-        Me.label1.Text = "Use the ""Control"" panel on the left to Add and Modify a control at run time."
+        Me.lblInstructions.BackColor = System.Drawing.Color.Transparent
+        Me.lblInstructions.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblInstructions.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblInstructions.Location = New System.Drawing.Point(190, 116)
+        Me.lblInstructions.Name = "lblInstructions"
+        Me.lblInstructions.Size = New System.Drawing.Size(334, 33)
+        Me.lblInstructions.TabIndex = 2
+        Me.lblInstructions.Text = "Use the ""Control"" panel on the left to Add and Modify a control at run time."
         '
         'lblTitle1
         '

@@ -2,12 +2,12 @@ Imports System.Windows.Forms
 Imports FengariSystem.Drawing.Drawing2D
 Imports FengariSystem.Windows.Forms
 
+''' <summary>
+''' Demo form that adds one button at run time and changes it, calling UpdateTarget on the
+''' resizer after each change.
+''' </summary>
 Public Class WinFormResizerExampleForm
 
-    ''' <summary>
-    ''' Demo form that adds one button at run time and changes it, calling UpdateTarget on the
-    ''' resizer after each change.
-    ''' </summary>
     Private _btnNewControl As System.Windows.Forms.Button
 
 #Region "Entry Point"
@@ -52,7 +52,7 @@ Public Class WinFormResizerExampleForm
             ' Below the designer buttons: their lower row ends at 77 + 54 = 131, so 139 leaves an
             ' 8 px gap.
             _btnNewControl.Location = New System.Drawing.Point(6, 139)
-            _btnNewControl.Name = "lblNewControl"
+            _btnNewControl.Name = "btnNewControl"
             _btnNewControl.Size = New System.Drawing.Size(141, 54)
             _btnNewControl.TabIndex = 1
             _btnNewControl.Text = "New Control"

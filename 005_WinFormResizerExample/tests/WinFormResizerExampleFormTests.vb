@@ -23,7 +23,7 @@ Public Class WinFormResizerExampleFormTests
     ''' <summary>Clicks the named button and returns the new control, if there is one.</summary>
     Private Shared Function Click(ByVal form As Form, ByVal name As String) As Button
         DirectCast(Find(form, name), Button).PerformClick()
-        Return DirectCast(Find(form, "lblNewControl"), Button)
+        Return DirectCast(Find(form, "btnNewControl"), Button)
     End Function
 
     Private Shared Sub AssertColour(ByVal expected As Color, ByVal image As Image, ByVal x As Integer, ByVal y As Integer)
